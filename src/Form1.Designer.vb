@@ -461,6 +461,7 @@ Partial Class Form1
         Me.MainMenuStrip = Me._menu
         Me.MaximizeBox = False
         Me.Name = "Form1"
+        Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "ShortcutMan.G"
         Me.TransparencyKey = System.Drawing.Color.Orchid

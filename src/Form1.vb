@@ -54,7 +54,7 @@ Public Class Form1
             newlist.Insert(1, "drag&drop.N")
             newlist.Insert(2, "iconchange.N")
             newlist.Insert(3, "remove.N")
-            Dim newarray As Array = newlist.ToArray
+            Dim newarray As String() = newlist.ToArray
             File.WriteAllLines(My.Application.Info.DirectoryPath & "\data\" & "tips.txt", newarray)
         End If
         Try
@@ -85,7 +85,7 @@ Public Class Form1
             Fres16.Insert(4, "vertical")
             Fres16.Insert(5, "EN")
             Fres16.Insert(6, "True")
-            Dim Fres16Array As Array = Fres16.ToArray
+            Dim Fres16Array As String() = Fres16.ToArray
             File.WriteAllLines(My.Application.Info.DirectoryPath & "\data\" & "config.txt", Fres16Array)
         End If
         ' pdata ends with a backslash, so file names are appended to it directly.
@@ -194,7 +194,7 @@ Public Class Form1
                 clist.Insert(7, "- Bug corrigido: Agora o SMG adiciona o destino de um atalho em vez do destino para o atalho.")
                 clist.Insert(8, "")
             End If
-            Dim clista As Array = clist.ToArray
+            Dim clista As String() = clist.ToArray
             File.WriteAllLines(My.Application.Info.DirectoryPath & "\data\upd\" & version & ".txt", clista)
             Dim txtc As String = File.ReadAllText(My.Application.Info.DirectoryPath & "\data\upd\" & version & ".txt")
             MessageBox.Show(txtc, "ShortcutMan.G", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -248,7 +248,7 @@ Public Class Form1
             End If
             tip.RemoveAt(1)
             tip.Insert(1, "drag&drop.Y")
-            Dim t As Array = tip.ToArray
+            Dim t As String() = tip.ToArray
             File.WriteAllLines(My.Application.Info.DirectoryPath & "\data\" & "tips.txt", t)
         End If
         Add.Show()
@@ -426,7 +426,7 @@ Public Class Form1
     Sub REMOVEWRONGLINES(ByVal wronglines As List(Of String))
         Dim listienw As New StreamReader(pdata & "list.txt")
         Dim fili As New List(Of String)
-        Dim arli As Array = File.ReadAllLines(My.Application.Info.DirectoryPath & "\data\" & "list.txt")
+        Dim arli As String() = File.ReadAllLines(My.Application.Info.DirectoryPath & "\data\" & "list.txt")
         fili.AddRange(arli)
         If fili.Count > 0 Then
             While wronglines.Count > 0
@@ -1009,7 +1009,7 @@ Public Class Form1
             End If
             tip.RemoveAt(0)
             tip.Insert(0, "trayshow.Y")
-            Dim t As Array = tip.ToArray
+            Dim t As String() = tip.ToArray
             File.WriteAllLines(My.Application.Info.DirectoryPath & "\data\" & "tips.txt", t)
         End If
         If Me.Visible = False Then
@@ -1213,7 +1213,7 @@ Public Class Form1
             End If
             tip.RemoveAt(1)
             tip.Insert(1, "drag&drop.Y")
-            Dim t As Array = tip.ToArray
+            Dim t As String() = tip.ToArray
             File.WriteAllLines(My.Application.Info.DirectoryPath & "\data\" & "tips.txt", t)
         End If
         ' Both timers are paused while the modal dialog is open. The dialog lies outside the
@@ -1257,7 +1257,7 @@ Public Class Form1
             End If
             tip.RemoveAt(1)
             tip.Insert(1, "drag&drop.Y")
-            Dim t As Array = tip.ToArray
+            Dim t As String() = tip.ToArray
             File.WriteAllLines(My.Application.Info.DirectoryPath & "\data\" & "tips.txt", t)
         End If
         ' These timers are paused for the same reason as in the file browser. An empty
@@ -1342,7 +1342,7 @@ Public Class Form1
         Try
             Dim defiles As New List(Of String)
             Dim deSMGList As String = My.Application.Info.DirectoryPath & "\data\" & "list.txt"
-            Dim desharray As Array = File.ReadAllLines(deSMGList)
+            Dim desharray As String() = File.ReadAllLines(deSMGList)
             defiles.AddRange(desharray)
             ' Clearing the array has no effect on the file. The array is replaced by the list
             ' contents on the next line.

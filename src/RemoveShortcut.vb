@@ -45,7 +45,7 @@ Public Class RemoveShortcut
             ' positions, and ".Y" keeps it from showing again.
             tips.RemoveAt(2)
             tips.Insert(2, "iconchange.Y")
-            Dim writeText As Array = tips.ToArray
+            Dim writeText As String() = tips.ToArray
             System.IO.File.WriteAllLines(My.Application.Info.DirectoryPath + "\data\tips.txt", writeText)
         End If
     End Sub
@@ -86,7 +86,7 @@ Public Class RemoveShortcut
             End If
             tips.RemoveAt(3)
             tips.Insert(3, "remove.Y")
-            Dim writeText As Array = tips.ToArray
+            Dim writeText As String() = tips.ToArray
             System.IO.File.WriteAllLines(My.Application.Info.DirectoryPath + "\data\tips.txt", writeText)
         End If
         Try
