@@ -33,9 +33,9 @@ Public Class Browse_Icon
                 ' Folders save under a "folder_" prefix; if fullpath is neither a file nor a
                 ' folder, nothing is saved.
                 If IO.File.Exists(RemoveShortcut.fullpath) Then
-                    Resized.Save(My.Application.Info.DirectoryPath & "\icon\" & RemoveShortcut.iconame & ".png", System.Drawing.Imaging.ImageFormat.Png)
+                    Resized.Save(IO.Path.GetFullPath(My.Application.Info.DirectoryPath & "\icon\" & RemoveShortcut.iconame & ".png"), System.Drawing.Imaging.ImageFormat.Png)
                 ElseIf IO.Directory.Exists(RemoveShortcut.fullpath) Then
-                    Resized.Save(My.Application.Info.DirectoryPath & "\icon\folder_" & RemoveShortcut.iconame & ".png", System.Drawing.Imaging.ImageFormat.Png)
+                    Resized.Save(IO.Path.GetFullPath(My.Application.Info.DirectoryPath & "\icon\folder_" & RemoveShortcut.iconame & ".png"), System.Drawing.Imaging.ImageFormat.Png)
                 End If
             Catch ex As Exception
                 If Form1.LANG = "EN" Then MessageBox.Show("Error: The file might be corrupt.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)

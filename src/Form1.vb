@@ -26,7 +26,7 @@ Public Class Form1
         If Directory.Exists(My.Application.Info.DirectoryPath & "\icon\") = False Then
             Directory.CreateDirectory(My.Application.Info.DirectoryPath & "\icon\")
             Dim img As New Bitmap(My.Resources.folder)
-            img.Save(My.Application.Info.DirectoryPath & "\icon\folder.png")
+            img.Save(Path.GetFullPath(My.Application.Info.DirectoryPath & "\icon\folder.png"))
         End If
         If Directory.Exists(My.Application.Info.DirectoryPath & "\data\") = False Then
             Directory.CreateDirectory(My.Application.Info.DirectoryPath & "\data\")
@@ -264,7 +264,7 @@ Public Class Form1
     ''' file nor a folder, licon keeps its previous value.
     ''' </summary>
     Sub GETICON(ByVal FilePath As String)
-        Dim nichegraph As String = FilePath
+        Dim nichegraph As String = FilePath.Replace("/", "\")
         ' Each pass removes every character up to and including the first backslash. The inner
         ' loop deletes the character before the backslash, one step at a time, until the backslash
         ' sits at index 0, and then it is removed. For example, "C:\a\b.txt" becomes "a\b.txt" and
@@ -281,24 +281,24 @@ Public Class Form1
             End If
         End While
         If File.Exists(My.Application.Info.DirectoryPath & "\icon\" & nichegraph & ".png") Then
-            licon = My.Application.Info.DirectoryPath & "\icon\" & nichegraph & ".png"
+            licon = Path.GetFullPath(My.Application.Info.DirectoryPath & "\icon\" & nichegraph & ".png")
         Else
             If File.Exists(My.Application.Info.DirectoryPath & "\icon\" & "folder_" & nichegraph & ".png") Then
-                licon = My.Application.Info.DirectoryPath & "\icon\" & "folder_" & nichegraph & ".png"
+                licon = Path.GetFullPath(My.Application.Info.DirectoryPath & "\icon\" & "folder_" & nichegraph & ".png")
             Else
                 Try
                     If File.Exists(FilePath) = True Then
                         Dim docicon As Icon = Icon.ExtractAssociatedIcon(FilePath)
                         Dim pngicone As Bitmap
                         pngicone = docicon.ToBitmap
-                        pngicone.Save(My.Application.Info.DirectoryPath & "\icon\" & nichegraph & ".png", System.Drawing.Imaging.ImageFormat.Png)
-                        licon = My.Application.Info.DirectoryPath & "\icon\" & nichegraph & ".png"
+                        pngicone.Save(Path.GetFullPath(My.Application.Info.DirectoryPath & "\icon\" & nichegraph & ".png"), System.Drawing.Imaging.ImageFormat.Png)
+                        licon = Path.GetFullPath(My.Application.Info.DirectoryPath & "\icon\" & nichegraph & ".png")
                     ElseIf Directory.Exists(FilePath) = True Then
                         ' Folder icons are copies of folder.png. That file is written only on the
                         ' run that first creates the icon folder. If the copy fails, the Catch
                         ' below reports it.
                         File.Copy(My.Application.Info.DirectoryPath & "\icon\folder.png", My.Application.Info.DirectoryPath & "\icon\" & "folder_" & nichegraph & ".png")
-                        licon = My.Application.Info.DirectoryPath & "\icon\" & "folder_" & nichegraph & ".png"
+                        licon = Path.GetFullPath(My.Application.Info.DirectoryPath & "\icon\" & "folder_" & nichegraph & ".png")
                     End If
                 Catch ex As Exception
                     MessageBox.Show("Error: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)

@@ -152,7 +152,7 @@ Public Class RemoveShortcut
     'get file name of link, without its folder path
     Public Function NAMEONLY(ByVal line As String)
         Dim Index As Integer
-        Dim temp As String = line
+        Dim temp As String = line.Replace("/", "\")
         While temp.Contains("\")
             Index = temp.IndexOf("\")
             ' Deletes every character before the backslash one at a time, leaving the backslash at
