@@ -33,7 +33,7 @@ Public Class SHORTCUT
             Else
                 Add.ADDFILE(thefile)
             End If
-
+            Exit While
         End While
     End Sub
 
@@ -61,7 +61,7 @@ Public Class SHORTCUT
             Else
                 Add.ADDFOLDER(thefile)
             End If
-
+            Exit While
         End While
     End Sub
 
