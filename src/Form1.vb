@@ -90,14 +90,6 @@ Public Class Form1
         End If
         ' pdata ends with a backslash, so file names are appended to it directly.
         pdata = My.Application.Info.DirectoryPath & "\data\"
-        ' Slot 0 holds an empty placeholder so that shortcuts(n) belongs to button Bn for n from 1
-        ' to 20. Every consumer depends on this offset: the count label, IMG2BOX and the twenty
-        ' click handlers. With three loaded paths, Count is 4 and the label reads "3 / 20".
-        shortcuts.Insert(0, "")
-        Call LOADDATA()
-        ' The count is set once here, after loading. It shows loaded shortcuts, not lines in
-        ' list.txt.
-        count.Text = shortcuts.Count - 1 & " / " & "20"
         _Icon.Visible = True
         BackColor = Color.WhiteSmoke
         toolsmenu.BackColor = Color.WhiteSmoke
@@ -155,6 +147,14 @@ Public Class Form1
             End If
             Call Options.COLORS(_col)
         End If
+        ' Slot 0 holds an empty placeholder so that shortcuts(n) belongs to button Bn for n from 1
+        ' to 20. Every consumer depends on this offset: the count label, IMG2BOX and the twenty
+        ' click handlers. With three loaded paths, Count is 4 and the label reads "3 / 20".
+        shortcuts.Insert(0, "")
+        Call LOADDATA()
+        ' The count is set once here, after loading. It shows loaded shortcuts, not lines in
+        ' list.txt.
+        count.Text = shortcuts.Count - 1 & " / " & "20"
         ' version.vr is rewritten on every start. The update check compares the downloaded text
         ' against this file, not against a constant.
         File.WriteAllText(My.Application.Info.DirectoryPath & "\data\" & "version.vr", "2.0.3")
