@@ -90,15 +90,15 @@ Public Class RemoveShortcut
             System.IO.File.WriteAllLines(My.Application.Info.DirectoryPath + "\data\tips.txt", writeText)
         End If
         Try
-            ' The first selected item is always taken; removing it from Box shrinks SelectedItems,
-            ' so the loop ends when none remain.
-            While Box.SelectedItems.Count > 0
+            ' Each selected item is taken in turn from a copy of the selection, since removing an
+            ' item from Box may clear the selection (Mono's ListBox does).
+            For Each entry As String In New ArrayList(Box.SelectedItems)
                 Dim templist As New List(Of String)
                 Dim line As String
                 Dim deletedata() As String = System.IO.File.ReadAllLines(path)
                 templist.AddRange(deletedata)
                 Array.Clear(deletedata, 0, deletedata.Length)
-                line = Box.SelectedItems(0)
+                line = entry
                 ' Cuts through the separator and its 5 characters, e.g. "a.txt  :  C:\x\a.txt"
                 ' gives "C:\x\a.txt".
                 line = line.Remove(0, line.IndexOf("  :  ") + 5)
@@ -107,9 +107,9 @@ Public Class RemoveShortcut
                 templist.Remove(line)
                 deletedata = templist.ToArray
                 System.IO.File.WriteAllLines(path, deletedata)
-                Box.Items.Remove(Box.SelectedItems(0))
+                Box.Items.Remove(entry)
                 FORM1RESET()
-            End While
+            Next
         Catch ex As Exception
             If Form1.LANG = "EN" Then
                 MessageBox.Show("An error occured when trying to update data. Please try to restart the application.", "ERROR", MessageBoxButtons.OK, MessageBoxIcon.Error)
