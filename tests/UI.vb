@@ -12,7 +12,6 @@ Module UI
         Dim ready As New ManualResetEvent(False)
         Dim loopThread As New Thread(Sub()
                                          host = New Control()
-                                         host.CreateControl()
                                          Dim handle As IntPtr = host.Handle
                                          ready.Set()
                                          Application.Run()
@@ -23,18 +22,8 @@ Module UI
         ready.WaitOne()
     End Sub
 
-    Public Function Run(Of T)(ByVal f As Func(Of T)) As T
-        Start()
-        Return CType(host.Invoke(f), T)
-    End Function
-
-    Public Sub Run(ByVal a As Action)
-        Start()
-        host.Invoke(a)
-    End Sub
-
-    ' For a call that opens a modal box: it runs on the loop while the test answers the box, and
-    ' Finish waits for its end and throws what it threw.
+    ' Starts a call on the loop and returns a wait for its end, which gives what it threw. A call
+    ' that opens a modal box runs on while the test answers the box.
     Public Function Post(ByVal a As Action) As Func(Of Exception)
         Start()
         Dim thrown As Exception = Nothing
@@ -48,15 +37,25 @@ Module UI
                                         done.Set()
                                     End Sub))
         Return Function()
-                   If Not done.WaitOne(20000) Then Return New TimeoutException()
+                   If Not done.WaitOne(20000) Then Return New TimeoutException("still running, a modal box open?")
                    Return thrown
                End Function
     End Function
 
     Public Sub Finish(ByVal posted As Func(Of Exception))
         Dim thrown As Exception = posted()
-        If thrown IsNot Nothing Then Throw New Exception("The posted call failed", thrown)
+        If thrown IsNot Nothing Then Throw New Exception("The call on the UI thread failed", thrown)
     End Sub
+
+    Public Sub Run(ByVal a As Action)
+        Finish(Post(a))
+    End Sub
+
+    Public Function Run(Of T)(ByVal f As Func(Of T)) As T
+        Dim result As T
+        Finish(Post(Sub() result = f()))
+        Return result
+    End Function
 
     ' Waits for a message box, answers it and returns its text; Nothing when none opens in time.
     Public Function Answer(Optional ByVal result As DialogResult = DialogResult.OK, Optional ByVal seconds As Integer = 10) As String

@@ -1,0 +1,98 @@
+Imports System.IO
+
+Public Class UpdateTests
+    Private Shared Sub Serve(ByVal version As String, Optional ByVal setup As Byte() = Nothing)
+        File.WriteAllText(Path.Combine(App.SiteFolder, "check.txt"), version)
+        If setup IsNot Nothing Then File.WriteAllBytes(Path.Combine(App.SiteFolder, "setup.exe"), setup)
+    End Sub
+
+    Private Shared Sub Check()
+        UI.Run(Sub()
+                   F.UpdateForm.Show()
+                   F.UpdateForm.checkbtn.PerformClick()
+               End Sub)
+        Assert.True(UI.WaitFor(Function() F.UpdateForm.checkbtn.Enabled))
+    End Sub
+
+    <Fact>
+    Public Sub NewerVersionEnablesDownload()
+        App.Start({})
+        Serve("2.0.4")
+        Check()
+        UI.Run(Sub()
+                   Assert.Equal("Newer version available: 2.0.4", F.UpdateForm.status.Text)
+                   Assert.True(F.UpdateForm.downbtn.Enabled)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub SameVersionIsUpToDate()
+        App.Start({})
+        Serve("2.0.3")
+        Check()
+        UI.Run(Sub()
+                   Assert.Equal("This version is up to date.", F.UpdateForm.status.Text)
+                   Assert.False(F.UpdateForm.downbtn.Enabled)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub StoppedSiteGivesTheErrorStatus()
+        App.Start({})
+        App.Site.StopServing()
+        Try
+            UI.Run(Sub()
+                       F.UpdateForm.Show()
+                       F.UpdateForm.checkbtn.PerformClick()
+                   End Sub)
+            Assert.Equal("An error occurred. Please check your connection.", UI.Answer())
+            UI.Run(Sub() Assert.Equal("An error occurred. Please check your connection.", F.UpdateForm.status.Text))
+        Finally
+            App.Site = New UpdateSite.Site(App.SitePort, App.SiteFolder)
+            App.Site.Start()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DownloadSavesSetupAndStartsTheUpdater()
+        Dim setup(4999) As Byte
+        Call New Random(7).NextBytes(setup)
+        App.Start({})
+        Dim main As ShortcutMan.G.Form1 = UI.Run(Function() F.Form1)
+        Serve("2.0.4", setup)
+        Check()
+        UI.Run(Sub() F.UpdateForm.downbtn.PerformClick())
+        Assert.Equal("Download complete. ShortcutMan.G will now restart.", UI.Answer())
+        Assert.Equal(setup, File.ReadAllBytes(Path.Combine(App.Folder, "setup.exe")))
+        Assert.True(UI.WaitFor(Function() main.IsDisposed))
+        Dim restarted As Process = Nothing
+        For i As Integer = 1 To 100
+            restarted = Array.Find(Process.GetProcesses(), Function(p) p.Id <> Process.GetCurrentProcess().Id AndAlso CommandLine(p).Contains("ShortcutMan.G.exe"))
+            If restarted IsNot Nothing Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Assert.NotNull(restarted)
+        restarted.Kill()
+        restarted.WaitForExit()
+    End Sub
+
+    Private Shared Function CommandLine(ByVal p As Process) As String
+        Try
+            Return File.ReadAllText("/proc/" & p.Id & "/cmdline")
+        Catch ex As IOException
+            Return ""
+        End Try
+    End Function
+
+    <Fact>
+    Public Sub AutomaticCheckOffersTheNewerVersion()
+        App.Start({})
+        Serve("2.0.4")
+        UI.Run(Sub() F.Form1.AUTOUPDATE())
+        Assert.Contains("new ShortcutMan.G version available: 2.0.4", UI.Answer(DialogResult.Yes))
+        UI.Run(Sub()
+                   Assert.True(F.UpdateForm.Visible)
+                   Assert.True(F.UpdateForm.downbtn.Enabled)
+               End Sub)
+    End Sub
+End Class
