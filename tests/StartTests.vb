@@ -4,6 +4,7 @@ Public Class StartTests
     <Fact>
     Public Sub FirstStartWritesItsFilesAndLoadsTheListOnce()
         App.Fresh()
+        File.WriteAllText(Path.Combine(App.SiteFolder, "check.txt"), "2.0.3")
         Dim a As String = App.TempFile("a.txt"), b As String = App.TempDir("b")
         Directory.CreateDirectory(App.Data)
         File.WriteAllLines(App.ListFile, {a, b})

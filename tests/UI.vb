@@ -37,13 +37,14 @@ Module UI
                                         done.Set()
                                     End Sub))
         Return Function()
-                   If Not done.WaitOne(20000) Then Return New TimeoutException("still running, a modal box open?")
+                   If Not done.WaitOne(20000) Then Return New TimeoutException()
                    Return thrown
                End Function
     End Function
 
     Public Sub Finish(ByVal posted As Func(Of Exception))
         Dim thrown As Exception = posted()
+        If TypeOf thrown Is TimeoutException Then thrown = New TimeoutException("Still running; an open box says: " & Answer(DialogResult.OK, 0))
         If thrown IsNot Nothing Then Throw New Exception("The call on the UI thread failed", thrown)
     End Sub
 

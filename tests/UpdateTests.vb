@@ -46,7 +46,7 @@ Public Class UpdateTests
                        F.UpdateForm.checkbtn.PerformClick()
                    End Sub)
             Assert.Equal("An error occurred. Please check your connection.", UI.Answer())
-            UI.Run(Sub() Assert.Equal("An error occurred. Please check your connection.", F.UpdateForm.status.Text))
+            Assert.True(UI.WaitFor(Function() F.UpdateForm.status.Text = "An error occurred. Please check your connection."))
         Finally
             App.Site = New UpdateSite.Site(App.SitePort, App.SiteFolder)
             App.Site.Start()
