@@ -143,6 +143,11 @@ Public Class RemoveShortcut
         Form1.B18.ImageLocation = ""
         Form1.B19.ImageLocation = ""
         Form1.B20.ImageLocation = ""
+        ' Mono's PictureBox keeps its image when ImageLocation is emptied, so the images are
+        ' cleared too.
+        For Each box As Control In Form1.Controls
+            If TypeOf box Is PictureBox Then CType(box, PictureBox).Image = Nothing
+        Next
         Form1.shortcuts.Clear()
         ' A blank placeholder sits at index 0, which is why the count shown is Count - 1.
         Form1.shortcuts.Insert(0, "")
