@@ -76,6 +76,7 @@ Public Class BarTests
                    F.Form1.RemoveToolStripMenuItem.PerformClick()
                    Assert.Equal({"", b}, F.Form1.shortcuts)
                    Assert.Equal("1 / 20", F.Form1.count.Text)
+                   Assert.Null(F.Form1.B2.Image)
                End Sub)
         Assert.Equal({b}, App.Lines(App.ListFile))
     End Sub
