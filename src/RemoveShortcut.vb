@@ -143,10 +143,14 @@ Public Class RemoveShortcut
         Form1.B18.ImageLocation = ""
         Form1.B19.ImageLocation = ""
         Form1.B20.ImageLocation = ""
-        ' Mono's PictureBox keeps its image when ImageLocation is emptied, so the images are
-        ' cleared too.
+        ' Mono's PictureBox keeps its image when ImageLocation is emptied, and without WaitOnLoad
+        ' an earlier load still on its way sets one later, so the buttons load at once and their
+        ' images are cleared.
         For Each box As Control In Form1.Controls
-            If TypeOf box Is PictureBox Then CType(box, PictureBox).Image = Nothing
+            If TypeOf box Is PictureBox Then
+                CType(box, PictureBox).WaitOnLoad = True
+                CType(box, PictureBox).Image = Nothing
+            End If
         Next
         Form1.shortcuts.Clear()
         ' A blank placeholder sits at index 0, which is why the count shown is Count - 1.
