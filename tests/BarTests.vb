@@ -108,6 +108,8 @@ Public Class BarTests
                    edit.removeb.PerformClick()
                    Assert.Equal({"", a, d}, F.Form1.shortcuts)
                End Sub)
+        Threading.Thread.Sleep(1000)
+        UI.Run(Sub() Assert.Null(F.Form1.B3.Image))
         Assert.Equal({a, d}, App.Lines(App.ListFile))
     End Sub
 

@@ -90,9 +90,6 @@ Public Class UpdateTests
         Serve("2.0.4")
         UI.Run(Sub() F.Form1.AUTOUPDATE())
         Assert.Contains("new ShortcutMan.G version available: 2.0.4", UI.Answer(DialogResult.Yes))
-        UI.Run(Sub()
-                   Assert.True(F.UpdateForm.Visible)
-                   Assert.True(F.UpdateForm.downbtn.Enabled)
-               End Sub)
+        Assert.True(UI.WaitFor(Function() F.UpdateForm.Visible AndAlso F.UpdateForm.downbtn.Enabled))
     End Sub
 End Class
