@@ -52,13 +52,18 @@ Module App
 
     ' Starts Form1 on a folder that has run before: no Features box, no tips, no update check.
     Sub Start(ByVal list As String(), Optional ByVal config As String() = Nothing, Optional ByVal tips As String() = Nothing)
+        Prepare(list, config, tips)
+        UI.Run(Sub() F.Form1.Show())
+    End Sub
+
+    ' Lays out such a folder without starting Form1.
+    Sub Prepare(ByVal list As String(), Optional ByVal config As String() = Nothing, Optional ByVal tips As String() = Nothing)
         Fresh()
         Directory.CreateDirectory(Path.Combine(Data, "upd"))
         File.WriteAllText(Path.Combine(Data, "upd", "2.0.3.txt"), "")
         File.WriteAllLines(ConfigFile, If(config, DefaultConfig))
         File.WriteAllLines(TipsFile, If(tips, SeenTips))
         File.WriteAllLines(ListFile, list)
-        UI.Run(Sub() F.Form1.Show())
     End Sub
 
     Function TempFile(ByVal name As String, Optional ByVal content As String = "x") As String
