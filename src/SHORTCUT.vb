@@ -22,7 +22,7 @@ Public Class SHORTCUT
             thefile = thelinktarget
             ' Targets inside the Windows Installer folder are refused, and the Add form is shown
             ' so the user can type the path instead.
-            If thefile.Contains("C:\WINDOWS\Installer") Then
+            If thefile.ToUpperInvariant.Contains("C:\WINDOWS\INSTALLER") Then
                 If Form1.LANG = "EN" Then
                     MessageBox.Show("The shortcut target path detected by ShortcutMan.G is not allowed." & Environment.NewLine & "Please set the file full path manually.", "ATTENTION", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End If
@@ -50,7 +50,7 @@ Public Class SHORTCUT
             MyShortcut = MyShell.CreateShortcut(FileName)
             thelinktarget = thelinktarget & MyShortcut.TargetPath
             thefile = thelinktarget
-            If thefile.Contains("C:\WINDOWS\Installer") Then
+            If thefile.ToUpperInvariant.Contains("C:\WINDOWS\INSTALLER") Then
                 If Form1.LANG = "EN" Then
                     MessageBox.Show("The shortcut target path detected by ShortcutMan.G is not allowed." & Environment.NewLine & "Please set the file full path manually.", "ATTENTION", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                 End If

@@ -17,10 +17,12 @@ Public Class ShortcutTests
     <Fact>
     Public Sub TargetInTheInstallerFolderIsRefused()
         App.Start({})
-        Dim lnk As String = App.MakeLnk("installer.lnk", "C:\WINDOWS\Installer\setup.msi")
-        Dim called = UI.Post(Sub() ShortcutMan.G.SHORTCUT.getfile_target(lnk))
-        Assert.Contains("not allowed", UI.Answer())
-        UI.Finish(called)
+        For Each target As String In {"C:\WINDOWS\Installer\setup.msi", "C:\Windows\Installer\setup.msi"}
+            Dim lnk As String = App.MakeLnk("installer.lnk", target)
+            Dim called = UI.Post(Sub() ShortcutMan.G.SHORTCUT.getfile_target(lnk))
+            Assert.Contains("not allowed", UI.Answer())
+            UI.Finish(called)
+        Next
         UI.Run(Sub()
                    Assert.Equal({""}, F.Form1.shortcuts)
                    Assert.True(F.Add.Visible)
