@@ -379,16 +379,16 @@ Public Class Options
                 Me.ForeColor = Color.White
                 about.ForeColor = Color.White
                 UpdateForm.ForeColor = Color.White
-                RemoveShortcut.BackColor = Color.White
-                Browse_Icon.BackColor = Color.White
+                RemoveShortcut.ForeColor = Color.White
+                Browse_Icon.ForeColor = Color.White
             Else
                 Form1.ForeColor = Color.Black
                 Form1._menu.ForeColor = Color.Black
                 Me.ForeColor = Color.Black
                 about.ForeColor = Color.Black
                 UpdateForm.ForeColor = Color.Black
-                RemoveShortcut.BackColor = Color.Black
-                Browse_Icon.BackColor = Color.Black
+                RemoveShortcut.ForeColor = Color.Black
+                Browse_Icon.ForeColor = Color.Black
             End If
 
             Browse_Icon.BackColor = Form1._col

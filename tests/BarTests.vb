@@ -138,6 +138,8 @@ Public Class BarTests
                    Assert.Equal(0.8, F.Form1.Opacity, 2)
                    Assert.Equal(New Size(878, 110), F.Form1.Size)
                    Assert.Equal(Color.Black, F.Form1.B1.BackColor)
+                   Assert.Equal(Color.White, F.RemoveShortcut.ForeColor)
+                   Assert.Equal(Color.White, F.Browse_Icon.ForeColor)
                    Assert.Equal("Ficheiro", F.Form1.menu_file.Text)
                    F.Options.Show()
                    Assert.True(F.Options.horibox.Checked)
