@@ -1559,10 +1559,9 @@ Public Class Form1
             Try
                 Dim myversion As String = e.Result
                 Dim oldversion As String = (File.ReadAllText(My.Application.Info.DirectoryPath & "\data\" & "version.vr"))
-                ' The downloaded text and the stored version are compared as strings, not as
-                ' numbers. Any difference in the text, such as trailing whitespace, takes part in
-                ' the comparison.
-                If myversion > oldversion Then
+                ' The downloaded text and the stored version are compared as version numbers, so
+                ' 2.0.10 is newer than 2.0.3.
+                If New Version(myversion) > New Version(oldversion) Then
                     If Form1.LANG = "EN" Then
                         If MessageBox.Show("There is a new ShortcutMan.G version available: " & myversion & Environment.NewLine & _
                                            "Do you wish to download it now?", "ShortcutMan.G", MessageBoxButtons.YesNo, MessageBoxIcon.Information) = DialogResult.Yes Then

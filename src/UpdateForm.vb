@@ -81,7 +81,7 @@ Public Class UpdateForm
                 Dim resultString As String = CStr(e.Result)
                 Dim currentString As String = IO.File.ReadAllText(My.Application.Info.DirectoryPath & "\data\version.vr")
 
-                If resultString > currentString Then
+                If New Version(resultString) > New Version(currentString) Then
 
                     If Form1.LANG = "EN" Then
                         UpdateForm.status.Text = "Newer version available: " & resultString

@@ -23,6 +23,9 @@ Public Class UpdateTests
                    Assert.Equal("Newer version available: 2.0.4", F.UpdateForm.status.Text)
                    Assert.True(F.UpdateForm.downbtn.Enabled)
                End Sub)
+        Serve("2.0.10")
+        Check()
+        UI.Run(Sub() Assert.Equal("Newer version available: 2.0.10", F.UpdateForm.status.Text))
     End Sub
 
     <Fact>
@@ -34,6 +37,9 @@ Public Class UpdateTests
                    Assert.Equal("This version is up to date.", F.UpdateForm.status.Text)
                    Assert.False(F.UpdateForm.downbtn.Enabled)
                End Sub)
+        Serve("2.0.3" & vbLf)
+        Check()
+        UI.Run(Sub() Assert.Equal("This version is up to date.", F.UpdateForm.status.Text))
     End Sub
 
     <Fact>
