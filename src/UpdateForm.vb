@@ -58,7 +58,7 @@ Public Class UpdateForm
 
         UpdateForm.complete = TotalBytesToReceiveFormatted
 
-        UpdateForm.statusbar.Maximum = CInt(TotalBytesToReceiveFormatted)
+        UpdateForm.statusbar.Maximum = CInt(Math.Max(TotalBytesToReceiveFormatted, BytesReceivedFormatted))
         UpdateForm.statusbar.Minimum = CInt(0)
         UpdateForm.statusbar.Value = CInt(BytesReceivedFormatted)
 
@@ -166,7 +166,7 @@ Public Class UpdateForm
 
         UpdateForm.complete = TotalBytesToReceiveFormatted
 
-        UpdateForm.statusbar.Maximum = CInt(TotalBytesToReceiveFormatted)
+        UpdateForm.statusbar.Maximum = CInt(Math.Max(TotalBytesToReceiveFormatted, BytesReceivedFormatted))
         UpdateForm.statusbar.Minimum = CInt(0)
         UpdateForm.statusbar.Value = CInt(BytesReceivedFormatted)
 

@@ -71,6 +71,10 @@ Public Class UpdateTests
         Assert.Equal("Download complete. ShortcutMan.G will now restart.", UI.Answer())
         Assert.Equal(setup, File.ReadAllBytes(Path.Combine(App.Folder, "setup.exe")))
         Assert.True(UI.WaitFor(Function() main.IsDisposed))
+        KillRestarted()
+    End Sub
+
+    Private Shared Sub KillRestarted()
         Dim restarted As Process = Nothing
         For i As Integer = 1 To 100
             restarted = Array.Find(Process.GetProcesses(), Function(p) p.Id <> Process.GetCurrentProcess().Id AndAlso CommandLine(p).Contains("ShortcutMan.G.exe"))
@@ -80,6 +84,46 @@ Public Class UpdateTests
         Assert.NotNull(restarted)
         restarted.Kill()
         restarted.WaitForExit()
+    End Sub
+
+    ' A site that sends no Content-Length: the first 4 kB, then the rest when the test says so.
+    <Fact>
+    Public Sub DownloadOfUnknownSizeShowsItsProgress()
+        App.Start({})
+        Dim main As ShortcutMan.G.Form1 = UI.Run(Function() F.Form1)
+        Serve("2.0.4")
+        Check()
+        App.Site.StopServing()
+        Dim site As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, App.SitePort)
+        Dim rest As New Threading.ManualResetEventSlim()
+        Try
+            site.Start()
+            Threading.Tasks.Task.Run(Sub()
+                                         Using client As Net.Sockets.TcpClient = site.AcceptTcpClient()
+                                             Dim stream As Net.Sockets.NetworkStream = client.GetStream()
+                                             Dim reader As New StreamReader(stream, Text.Encoding.ASCII)
+                                             While reader.ReadLine() <> ""
+                                             End While
+                                             Dim head As Byte() = Text.Encoding.ASCII.GetBytes("HTTP/1.0 200 OK" & vbCrLf & vbCrLf)
+                                             Dim part(3999) As Byte
+                                             stream.Write(head, 0, head.Length)
+                                             stream.Write(part, 0, part.Length)
+                                             rest.Wait(20000)
+                                             stream.Write(part, 0, part.Length)
+                                         End Using
+                                     End Sub)
+            UI.Run(Sub() F.UpdateForm.downbtn.PerformClick())
+            Assert.True(UI.WaitFor(Function() F.UpdateForm.status.Text.StartsWith("Downloading...( 4 / ")))
+            rest.Set()
+            Assert.Equal("Download complete. ShortcutMan.G will now restart.", UI.Answer())
+            Assert.True(UI.WaitFor(Function() main.IsDisposed))
+            KillRestarted()
+        Finally
+            rest.Set()
+            site.Stop()
+            App.Site = New UpdateSite.Site(App.SitePort, App.SiteFolder)
+            App.Site.Start()
+        End Try
     End Sub
 
     Private Shared Function CommandLine(ByVal p As Process) As String
