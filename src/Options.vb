@@ -147,7 +147,10 @@ Public Class Options
     Private Sub applyb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles applyb.Click
         Dim chave As RegistryKey
         Dim raiz As RegistryKey = Registry.LocalMachine
-        chave = raiz.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
+        Try
+            chave = raiz.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run", True)
+        Catch ex As Exception
+        End Try
 
         If startbox.Checked = True Then
             Try
