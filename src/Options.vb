@@ -167,6 +167,10 @@ Public Class Options
 
             End Try
         End If
+        Try
+            chave.Close()
+        Catch ex As Exception
+        End Try
 
         If topbox.Checked = True Then
             Form1.TopMost = True
