@@ -37,6 +37,7 @@ Public Class Browse_Icon
                 ElseIf IO.Directory.Exists(RemoveShortcut.fullpath) Then
                     Resized.Save(IO.Path.GetFullPath(My.Application.Info.DirectoryPath & "\icon\folder_" & RemoveShortcut.iconame & ".png"), System.Drawing.Imaging.ImageFormat.Png)
                 End If
+                Resized.Dispose()
             Catch ex As Exception
                 If Form1.LANG = "EN" Then MessageBox.Show("Error: The file might be corrupt.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 If Form1.LANG = "PT" Then MessageBox.Show("Erro: O ficheiro pode estar corrupto.", "Erro", MessageBoxButtons.OK, MessageBoxIcon.Error)
