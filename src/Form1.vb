@@ -3,7 +3,7 @@ Public Class Form1
 
     ''' <summary>
     ''' LANG is "EN" or "PT" from config.txt. With any other value, every localized message and menu
-    ''' text is skipped.
+    ''' text is skipped, except the interop DLL's error at start, shown in English before LANG is read.
     ''' </summary>
     Public LANG As String
     Public shortcuts As New List(Of String)
@@ -64,7 +64,7 @@ Public Class Form1
                 File.WriteAllBytes(My.Application.Info.DirectoryPath & "\" & "Interop.IWshRuntimeLibrary.dll", My.Resources.Interop_IWshRuntimeLibrary)
             End If
         Catch ex As Exception
-            If LANG = "EN" Then
+            If LANG <> "PT" Then
                 MessageBox.Show("Interop.IWshRuntimeLibrary.dll could not be created." & Environment.NewLine & _
                     "Please restart SMG or reinstall it.", "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End If
