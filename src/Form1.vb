@@ -264,41 +264,41 @@ Public Class Form1
     ''' file nor a folder, licon keeps its previous value.
     ''' </summary>
     Sub GETICON(ByVal FilePath As String)
-        Dim nichegraph As String = FilePath.Replace("/", "\")
+        Dim iconname As String = FilePath.Replace("/", "\")
         ' Each pass removes every character up to and including the first backslash. The inner
         ' loop deletes the character before the backslash, one step at a time, until the backslash
         ' sits at index 0, and then it is removed. For example, "C:\a\b.txt" becomes "a\b.txt" and
         ' then "b.txt". A path ending in a backslash comes out empty.
-        While nichegraph.Contains("\")
+        While iconname.Contains("\")
             Dim ij As Integer
-            ij = nichegraph.IndexOf("\")
+            ij = iconname.IndexOf("\")
             While ij > 0
-                nichegraph = nichegraph.Remove(ij - 1, 1)
+                iconname = iconname.Remove(ij - 1, 1)
                 ij -= 1
             End While
             If ij = 0 Then
-                nichegraph = nichegraph.Remove(ij, 1)
+                iconname = iconname.Remove(ij, 1)
             End If
         End While
-        If File.Exists(My.Application.Info.DirectoryPath & "\icon\" & nichegraph & ".png") Then
-            licon = Path.GetFullPath(My.Application.Info.DirectoryPath & "\icon\" & nichegraph & ".png")
+        If File.Exists(My.Application.Info.DirectoryPath & "\icon\" & iconname & ".png") Then
+            licon = Path.GetFullPath(My.Application.Info.DirectoryPath & "\icon\" & iconname & ".png")
         Else
-            If File.Exists(My.Application.Info.DirectoryPath & "\icon\" & "folder_" & nichegraph & ".png") Then
-                licon = Path.GetFullPath(My.Application.Info.DirectoryPath & "\icon\" & "folder_" & nichegraph & ".png")
+            If File.Exists(My.Application.Info.DirectoryPath & "\icon\" & "folder_" & iconname & ".png") Then
+                licon = Path.GetFullPath(My.Application.Info.DirectoryPath & "\icon\" & "folder_" & iconname & ".png")
             Else
                 Try
                     If File.Exists(FilePath) = True Then
                         Dim docicon As Icon = Icon.ExtractAssociatedIcon(FilePath)
                         Dim pngicone As Bitmap
                         pngicone = docicon.ToBitmap
-                        pngicone.Save(Path.GetFullPath(My.Application.Info.DirectoryPath & "\icon\" & nichegraph & ".png"), System.Drawing.Imaging.ImageFormat.Png)
-                        licon = Path.GetFullPath(My.Application.Info.DirectoryPath & "\icon\" & nichegraph & ".png")
+                        pngicone.Save(Path.GetFullPath(My.Application.Info.DirectoryPath & "\icon\" & iconname & ".png"), System.Drawing.Imaging.ImageFormat.Png)
+                        licon = Path.GetFullPath(My.Application.Info.DirectoryPath & "\icon\" & iconname & ".png")
                     ElseIf Directory.Exists(FilePath) = True Then
                         ' Folder icons are copies of folder.png. That file is written only on the
                         ' run that first creates the icon folder. If the copy fails, the Catch
                         ' below reports it.
-                        File.Copy(My.Application.Info.DirectoryPath & "\icon\folder.png", My.Application.Info.DirectoryPath & "\icon\" & "folder_" & nichegraph & ".png")
-                        licon = Path.GetFullPath(My.Application.Info.DirectoryPath & "\icon\" & "folder_" & nichegraph & ".png")
+                        File.Copy(My.Application.Info.DirectoryPath & "\icon\folder.png", My.Application.Info.DirectoryPath & "\icon\" & "folder_" & iconname & ".png")
+                        licon = Path.GetFullPath(My.Application.Info.DirectoryPath & "\icon\" & "folder_" & iconname & ".png")
                     End If
                 Catch ex As Exception
                     MessageBox.Show("Error: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
