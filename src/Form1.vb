@@ -77,16 +77,15 @@ Public Class Form1
         ' percent, 3 is a KnownColor number (0 means none), 4 is the layout, 5 is the language and
         ' 6 is the update check. Index 0 is not read in this method.
         If File.Exists(My.Application.Info.DirectoryPath & "\data\" & "config.txt") = False Then
-            Dim Fres16 As New List(Of String)
-            Fres16.Insert(0, "False")
-            Fres16.Insert(1, "False")
-            Fres16.Insert(2, "100")
-            Fres16.Insert(3, "165")
-            Fres16.Insert(4, "vertical")
-            Fres16.Insert(5, "EN")
-            Fres16.Insert(6, "True")
-            Dim Fres16Array As String() = Fres16.ToArray
-            File.WriteAllLines(My.Application.Info.DirectoryPath & "\data\" & "config.txt", Fres16Array)
+            Dim defaultconfig As New List(Of String)
+            defaultconfig.Insert(0, "False")
+            defaultconfig.Insert(1, "False")
+            defaultconfig.Insert(2, "100")
+            defaultconfig.Insert(3, KnownColor.WhiteSmoke)
+            defaultconfig.Insert(4, "vertical")
+            defaultconfig.Insert(5, "EN")
+            defaultconfig.Insert(6, "True")
+            File.WriteAllLines(My.Application.Info.DirectoryPath & "\data\" & "config.txt", defaultconfig.ToArray)
         End If
         ' pdata ends with a backslash, so file names are appended to it directly.
         pdata = My.Application.Info.DirectoryPath & "\data\"
