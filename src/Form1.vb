@@ -35,9 +35,8 @@ Public Class Form1
         ' icon change and 3 remove. A suffix of .N means the tip is still to be shown and .Y means
         ' it was shown. The handlers read tip(0) and tip(1) by position.
         If File.Exists(My.Application.Info.DirectoryPath & "\data\" & "tips.txt") = True Then
-            Dim ficheiro As String() = File.ReadAllLines(My.Application.Info.DirectoryPath & "\data\" & "tips.txt")
             Dim lista As New List(Of String)
-            lista.AddRange(ficheiro)
+            lista.AddRange(File.ReadAllLines(My.Application.Info.DirectoryPath & "\data\" & "tips.txt"))
             ' A file with exactly three lines, or with more than four, is deleted so that the
             ' block below rewrites all four tips as unseen.
             If lista.Count > 4 Then
@@ -54,8 +53,7 @@ Public Class Form1
             newlist.Insert(1, "drag&drop.N")
             newlist.Insert(2, "iconchange.N")
             newlist.Insert(3, "remove.N")
-            Dim newarray As String() = newlist.ToArray
-            File.WriteAllLines(My.Application.Info.DirectoryPath & "\data\" & "tips.txt", newarray)
+            File.WriteAllLines(My.Application.Info.DirectoryPath & "\data\" & "tips.txt", newlist.ToArray)
         End If
         Try
             ' The interop DLL is extracted from resources only when absent from the application
@@ -101,8 +99,7 @@ Public Class Form1
         checkmouse.Interval = 300
         checkmouse.Enabled = True
         Dim confi As New List(Of String)
-        Dim cfg As Array = File.ReadAllLines(My.Application.Info.DirectoryPath & "\data\" & "config.txt")
-        confi.AddRange(cfg)
+        confi.AddRange(File.ReadAllLines(My.Application.Info.DirectoryPath & "\data\" & "config.txt"))
         If confi.Count > 0 Then
             If confi(1) = "True" Then
                 ' After one second autotop sets TopMost once and then stops itself. While TopMost,
@@ -193,8 +190,7 @@ Public Class Form1
                 clist.Insert(7, "- Bug corrigido: Agora o SMG adiciona o destino de um atalho em vez do destino para o atalho.")
                 clist.Insert(8, "")
             End If
-            Dim clista As String() = clist.ToArray
-            File.WriteAllLines(My.Application.Info.DirectoryPath & "\data\upd\" & version & ".txt", clista)
+            File.WriteAllLines(My.Application.Info.DirectoryPath & "\data\upd\" & version & ".txt", clist.ToArray)
             Dim txtc As String = File.ReadAllText(My.Application.Info.DirectoryPath & "\data\upd\" & version & ".txt")
             MessageBox.Show(txtc, "ShortcutMan.G", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
@@ -233,9 +229,8 @@ Public Class Form1
     ''' .Y. Reading tip(1) assumes tips.txt has at least two lines.
     ''' </summary>
     Private Sub AddButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menu2_add.Click
-        Dim tipf As Array = File.ReadAllLines(My.Application.Info.DirectoryPath & "\data\" & "tips.txt")
         Dim tip As New List(Of String)
-        tip.AddRange(tipf)
+        tip.AddRange(File.ReadAllLines(My.Application.Info.DirectoryPath & "\data\" & "tips.txt"))
         If tip(1) = "drag&drop.N" Then
             If LANG = "EN" Then
                 MessageBox.Show("Did you know that to add a shortcut" & Environment.NewLine & _
@@ -247,8 +242,7 @@ Public Class Form1
             End If
             tip.RemoveAt(1)
             tip.Insert(1, "drag&drop.Y")
-            Dim t As String() = tip.ToArray
-            File.WriteAllLines(My.Application.Info.DirectoryPath & "\data\" & "tips.txt", t)
+            File.WriteAllLines(My.Application.Info.DirectoryPath & "\data\" & "tips.txt", tip.ToArray)
         End If
         Add.Show()
     End Sub
@@ -458,8 +452,7 @@ Public Class Form1
             ' into no action. The window hides after a launch only when it is not TopMost, so a
             ' topmost window stays on screen.
             Try
-                Dim p1 As String = shortcuts(1)
-                Process.Start(p1)
+                Process.Start(shortcuts(1))
                 If TopMost = False Then
                     Me.Hide()
                     _Icon.Visible = True
@@ -486,8 +479,7 @@ Public Class Form1
     Private Sub B2_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles B2.MouseClick
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Try
-                Dim p2 As String = shortcuts(2)
-                Process.Start(p2)
+                Process.Start(shortcuts(2))
                 If TopMost = False Then
                     Me.Hide()
                     _Icon.Visible = True
@@ -511,8 +503,7 @@ Public Class Form1
     Private Sub B3_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles B3.MouseClick
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Try
-                Dim p3 As String = shortcuts(3)
-                Process.Start(p3)
+                Process.Start(shortcuts(3))
                 If TopMost = False Then
                     Me.Hide()
                     _Icon.Visible = True
@@ -536,8 +527,7 @@ Public Class Form1
     Private Sub B4_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles B4.MouseClick
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Try
-                Dim p4 As String = shortcuts(4)
-                Process.Start(p4)
+                Process.Start(shortcuts(4))
                 If TopMost = False Then
                     Me.Hide()
                     _Icon.Visible = True
@@ -561,8 +551,7 @@ Public Class Form1
     Private Sub B5_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles B5.MouseClick
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Try
-                Dim p5 As String = shortcuts(5)
-                Process.Start(p5)
+                Process.Start(shortcuts(5))
                 If TopMost = False Then
                     Me.Hide()
                     _Icon.Visible = True
@@ -586,8 +575,7 @@ Public Class Form1
     Private Sub B6_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles B6.MouseClick
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Try
-                Dim p6 As String = shortcuts(6)
-                Process.Start(p6)
+                Process.Start(shortcuts(6))
                 If TopMost = False Then
                     Me.Hide()
                     _Icon.Visible = True
@@ -611,8 +599,7 @@ Public Class Form1
     Private Sub B7_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles B7.MouseClick
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Try
-                Dim p7 As String = shortcuts(7)
-                Process.Start(p7)
+                Process.Start(shortcuts(7))
                 If TopMost = False Then
                     Me.Hide()
                     _Icon.Visible = True
@@ -636,8 +623,7 @@ Public Class Form1
     Private Sub B8_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles B8.MouseClick
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Try
-                Dim p8 As String = shortcuts(8)
-                Process.Start(p8)
+                Process.Start(shortcuts(8))
                 If TopMost = False Then
                     Me.Hide()
                     _Icon.Visible = True
@@ -661,8 +647,7 @@ Public Class Form1
     Private Sub B9_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles B9.MouseClick
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Try
-                Dim p9 As String = shortcuts(9)
-                Process.Start(p9)
+                Process.Start(shortcuts(9))
                 If TopMost = False Then
                     Me.Hide()
                     _Icon.Visible = True
@@ -686,8 +671,7 @@ Public Class Form1
     Private Sub B10_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles B10.MouseClick
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Try
-                Dim p10 As String = shortcuts(10)
-                Process.Start(p10)
+                Process.Start(shortcuts(10))
                 If TopMost = False Then
                     Me.Hide()
                     _Icon.Visible = True
@@ -711,8 +695,7 @@ Public Class Form1
     Private Sub B11_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles B11.MouseClick
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Try
-                Dim p11 As String = shortcuts(11)
-                Process.Start(p11)
+                Process.Start(shortcuts(11))
                 If TopMost = False Then
                     Me.Hide()
                     _Icon.Visible = True
@@ -736,8 +719,7 @@ Public Class Form1
     Private Sub B12_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles B12.MouseClick
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Try
-                Dim p12 As String = shortcuts(12)
-                Process.Start(p12)
+                Process.Start(shortcuts(12))
                 If TopMost = False Then
                     Me.Hide()
                     _Icon.Visible = True
@@ -761,8 +743,7 @@ Public Class Form1
     Private Sub B13_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles B13.MouseClick
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Try
-                Dim p13 As String = shortcuts(13)
-                Process.Start(p13)
+                Process.Start(shortcuts(13))
                 If TopMost = False Then
                     Me.Hide()
                     _Icon.Visible = True
@@ -786,8 +767,7 @@ Public Class Form1
     Private Sub B14_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles B14.MouseClick
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Try
-                Dim p14 As String = shortcuts(14)
-                Process.Start(p14)
+                Process.Start(shortcuts(14))
                 If TopMost = False Then
                     Me.Hide()
                     _Icon.Visible = True
@@ -811,8 +791,7 @@ Public Class Form1
     Private Sub B15_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles B15.MouseClick
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Try
-                Dim p15 As String = shortcuts(15)
-                Process.Start(p15)
+                Process.Start(shortcuts(15))
                 If TopMost = False Then
                     Me.Hide()
                     _Icon.Visible = True
@@ -836,8 +815,7 @@ Public Class Form1
     Private Sub B16_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles B16.MouseClick
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Try
-                Dim p16 As String = shortcuts(16)
-                Process.Start(p16)
+                Process.Start(shortcuts(16))
                 If TopMost = False Then
                     Me.Hide()
                     _Icon.Visible = True
@@ -861,8 +839,7 @@ Public Class Form1
     Private Sub B17_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles B17.MouseClick
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Try
-                Dim p17 As String = shortcuts(17)
-                Process.Start(p17)
+                Process.Start(shortcuts(17))
                 If TopMost = False Then
                     Me.Hide()
                     _Icon.Visible = True
@@ -886,8 +863,7 @@ Public Class Form1
     Private Sub B18_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles B18.MouseClick
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Try
-                Dim p18 As String = shortcuts(18)
-                Process.Start(p18)
+                Process.Start(shortcuts(18))
                 If TopMost = False Then
                     Me.Hide()
                     _Icon.Visible = True
@@ -911,8 +887,7 @@ Public Class Form1
     Private Sub B19_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles B19.MouseClick
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Try
-                Dim p19 As String = shortcuts(19)
-                Process.Start(p19)
+                Process.Start(shortcuts(19))
                 If TopMost = False Then
                     Me.Hide()
                     _Icon.Visible = True
@@ -936,8 +911,7 @@ Public Class Form1
     Private Sub B20_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles B20.MouseClick
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Try
-                Dim p20 As String = shortcuts(20)
-                Process.Start(p20)
+                Process.Start(shortcuts(20))
                 If TopMost = False Then
                     Me.Hide()
                     _Icon.Visible = True
@@ -992,9 +966,8 @@ Public Class Form1
     ''' just as a left click on the tray icon does.
     ''' </summary>
     Private Sub ShowToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShowToolStripMenuItem.Click
-        Dim tipf As Array = File.ReadAllLines(My.Application.Info.DirectoryPath & "\data\" & "tips.txt")
         Dim tip As New List(Of String)
-        tip.AddRange(tipf)
+        tip.AddRange(File.ReadAllLines(My.Application.Info.DirectoryPath & "\data\" & "tips.txt"))
         If tip(0) = "trayshow.N" Then
             If LANG = "EN" Then
                 MessageBox.Show("Did you know that to show ShortcutMan.G" & Environment.NewLine & _
@@ -1008,8 +981,7 @@ Public Class Form1
             End If
             tip.RemoveAt(0)
             tip.Insert(0, "trayshow.Y")
-            Dim t As String() = tip.ToArray
-            File.WriteAllLines(My.Application.Info.DirectoryPath & "\data\" & "tips.txt", t)
+            File.WriteAllLines(My.Application.Info.DirectoryPath & "\data\" & "tips.txt", tip.ToArray)
         End If
         If Me.Visible = False Then
             Me.Show()
@@ -1198,9 +1170,8 @@ Public Class Form1
         B20.BackColor = _col
     End Sub
     Private Sub FileToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menu_addfile.Click
-        Dim tipf As Array = File.ReadAllLines(My.Application.Info.DirectoryPath & "\data\" & "tips.txt")
         Dim tip As New List(Of String)
-        tip.AddRange(tipf)
+        tip.AddRange(File.ReadAllLines(My.Application.Info.DirectoryPath & "\data\" & "tips.txt"))
         If tip(1) = "drag&drop.N" Then
             If LANG = "EN" Then
                 MessageBox.Show("Did you know that to add a shortcut" & Environment.NewLine & _
@@ -1212,8 +1183,7 @@ Public Class Form1
             End If
             tip.RemoveAt(1)
             tip.Insert(1, "drag&drop.Y")
-            Dim t As String() = tip.ToArray
-            File.WriteAllLines(My.Application.Info.DirectoryPath & "\data\" & "tips.txt", t)
+            File.WriteAllLines(My.Application.Info.DirectoryPath & "\data\" & "tips.txt", tip.ToArray)
         End If
         ' Both timers are paused while the modal dialog is open. The dialog lies outside the
         ' form's bounds, so checkmouse would otherwise start the countdown and hide the window
@@ -1242,9 +1212,8 @@ Public Class Form1
         End If
     End Sub
     Private Sub FolderToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles menu_addfolder.Click
-        Dim tipf As Array = File.ReadAllLines(My.Application.Info.DirectoryPath & "\data\" & "tips.txt")
         Dim tip As New List(Of String)
-        tip.AddRange(tipf)
+        tip.AddRange(File.ReadAllLines(My.Application.Info.DirectoryPath & "\data\" & "tips.txt"))
         If tip(1) = "drag&drop.N" Then
             If LANG = "EN" Then
                 MessageBox.Show("Did you know that to add a shortcut" & Environment.NewLine & _
@@ -1256,8 +1225,7 @@ Public Class Form1
             End If
             tip.RemoveAt(1)
             tip.Insert(1, "drag&drop.Y")
-            Dim t As String() = tip.ToArray
-            File.WriteAllLines(My.Application.Info.DirectoryPath & "\data\" & "tips.txt", t)
+            File.WriteAllLines(My.Application.Info.DirectoryPath & "\data\" & "tips.txt", tip.ToArray)
         End If
         ' These timers are paused for the same reason as in the file browser. An empty
         ' SelectedPath after a cancel is skipped by the Length check.
