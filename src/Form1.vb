@@ -370,10 +370,10 @@ Public Class Form1
             wchange = False
             Dim wrongline As New List(Of String)
             If File.Exists(pdata & "list.txt") = True Then
-                Dim listien As New StreamReader(pdata & "list.txt")
+                Dim reader As New StreamReader(pdata & "list.txt")
                 Dim line As String
-                While listien.EndOfStream = False
-                    line = listien.ReadLine
+                While reader.EndOfStream = False
+                    line = reader.ReadLine
                     If File.Exists(line) = True Then
                         shortcuts.Insert(shortcuts.Count, line)
                         Call GETICON(line)
@@ -401,7 +401,7 @@ Public Class Form1
                 End While
                 ' The reader has to be closed before REMOVEWRONGLINES rewrites list.txt. Otherwise
                 ' the still-open handle would block the write.
-                listien.Close()
+                reader.Close()
                 If wchange = True Then
                     Call REMOVEWRONGLINES(wrongline)
                     wchange = False
@@ -412,25 +412,21 @@ Public Class Form1
         End Try
     End Sub
     ''' <summary>
-    ''' This removes the lines the user chose to erase and rewrites list.txt. The extra reader
-    ''' opened here must be closed before WriteAllLines, which is why the close comes after the loop
-    ''' and not after the write.
+    ''' This removes the lines the user chose to erase and rewrites list.txt.
     ''' </summary>
     Sub REMOVEWRONGLINES(ByVal wronglines As List(Of String))
-        Dim listienw As New StreamReader(pdata & "list.txt")
-        Dim fili As New List(Of String)
-        Dim arli As String() = File.ReadAllLines(My.Application.Info.DirectoryPath & "\data\" & "list.txt")
-        fili.AddRange(arli)
-        If fili.Count > 0 Then
+        Dim lines As New List(Of String)
+        lines.AddRange(File.ReadAllLines(My.Application.Info.DirectoryPath & "\data\" & "list.txt"))
+        If lines.Count > 0 Then
             While wronglines.Count > 0
-                Dim i As Integer = fili.Count
+                Dim i As Integer = lines.Count
                 ' The list is scanned from the bottom up. On a match, that line and the front
                 ' entry of wronglines are both dropped, and the scan continues downward with the
                 ' next entry.
                 While i > 0
                     If wronglines.Count > 0 Then
-                        If fili(i - 1) = wronglines(0) Then
-                            fili.Remove(fili(i - 1))
+                        If lines(i - 1) = wronglines(0) Then
+                            lines.Remove(lines(i - 1))
                             wronglines.Remove(wronglines(0))
                         End If
                     End If
@@ -438,10 +434,8 @@ Public Class Form1
                 End While
             End While
         End If
-        listienw.Close()
         Try
-            arli = fili.ToArray
-            File.WriteAllLines(pdata & "list.txt", arli)
+            File.WriteAllLines(pdata & "list.txt", lines.ToArray)
         Catch ex As Exception
             MessageBox.Show("Error: " & ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
@@ -1309,16 +1303,11 @@ Public Class Form1
         Try
             Dim defiles As New List(Of String)
             Dim deSMGList As String = My.Application.Info.DirectoryPath & "\data\" & "list.txt"
-            Dim desharray As String() = File.ReadAllLines(deSMGList)
-            defiles.AddRange(desharray)
-            ' Clearing the array has no effect on the file. The array is replaced by the list
-            ' contents on the next line.
-            Array.Clear(desharray, 0, desharray.Length)
+            defiles.AddRange(File.ReadAllLines(deSMGList))
             ' List.Remove drops only the first line equal to del_path. Any duplicate of the same
             ' path stays in list.txt.
             defiles.Remove(del_path)
-            desharray = defiles.ToArray
-            File.WriteAllLines(deSMGList, desharray)
+            File.WriteAllLines(deSMGList, defiles.ToArray)
             RemoveShortcut.FORM1RESET()
             Call shortmenu_default()
         Catch ex As Exception
