@@ -31,9 +31,8 @@ Public Class RemoveShortcut
         End If
         LOADSHORTCUTS()
         'Tips
-        Dim readText() As String = System.IO.File.ReadAllLines(My.Application.Info.DirectoryPath + "\data\tips.txt")
         Dim tips As New List(Of String)
-        tips.AddRange(readText)
+        tips.AddRange(System.IO.File.ReadAllLines(My.Application.Info.DirectoryPath + "\data\tips.txt"))
         If tips(2) = "iconchange.N" Then
             If Form1.LANG = "EN" Then
                 MessageBox.Show("Did you know that you can change a shortcut icon" & Environment.NewLine & "just by pressing the 'Change icon' button?", "Did you know...", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -45,8 +44,7 @@ Public Class RemoveShortcut
             ' positions, and ".Y" keeps it from showing again.
             tips.RemoveAt(2)
             tips.Insert(2, "iconchange.Y")
-            Dim writeText As String() = tips.ToArray
-            System.IO.File.WriteAllLines(My.Application.Info.DirectoryPath + "\data\tips.txt", writeText)
+            System.IO.File.WriteAllLines(My.Application.Info.DirectoryPath + "\data\tips.txt", tips.ToArray)
         End If
     End Sub
     Public Sub LOADSHORTCUTS()
@@ -74,9 +72,8 @@ Public Class RemoveShortcut
     'remove button
     Private Sub removeb_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles removeb.Click
         'Tips
-        Dim readText() As String = System.IO.File.ReadAllLines(My.Application.Info.DirectoryPath + "\data\tips.txt")
         Dim tips As New List(Of String)
-        tips.AddRange(readText)
+        tips.AddRange(System.IO.File.ReadAllLines(My.Application.Info.DirectoryPath + "\data\tips.txt"))
         If tips(3) = "remove.N" Then
             If Form1.LANG = "EN" Then
                 MessageBox.Show("Did you know that to remove a shortcut" & Environment.NewLine & "you can just right click on it?", "Did you know...", MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -86,8 +83,7 @@ Public Class RemoveShortcut
             End If
             tips.RemoveAt(3)
             tips.Insert(3, "remove.Y")
-            Dim writeText As String() = tips.ToArray
-            System.IO.File.WriteAllLines(My.Application.Info.DirectoryPath + "\data\tips.txt", writeText)
+            System.IO.File.WriteAllLines(My.Application.Info.DirectoryPath + "\data\tips.txt", tips.ToArray)
         End If
         Try
             ' Each selected item is taken in turn from a copy of the selection, since removing an
@@ -95,9 +91,7 @@ Public Class RemoveShortcut
             For Each entry As String In New ArrayList(Box.SelectedItems)
                 Dim templist As New List(Of String)
                 Dim line As String
-                Dim deletedata() As String = System.IO.File.ReadAllLines(path)
-                templist.AddRange(deletedata)
-                Array.Clear(deletedata, 0, deletedata.Length)
+                templist.AddRange(System.IO.File.ReadAllLines(path))
                 line = entry
                 ' Cuts through the separator and its 5 characters, e.g. "a.txt  :  C:\x\a.txt"
                 ' gives "C:\x\a.txt".
@@ -105,8 +99,7 @@ Public Class RemoveShortcut
                 ' List.Remove deletes only the first matching line, so a duplicated path loses one
                 ' copy per selected entry.
                 templist.Remove(line)
-                deletedata = templist.ToArray
-                System.IO.File.WriteAllLines(path, deletedata)
+                System.IO.File.WriteAllLines(path, templist.ToArray)
                 Box.Items.Remove(entry)
                 FORM1RESET()
             Next
@@ -184,9 +177,7 @@ Public Class RemoveShortcut
                 Dim index As Integer
                 Dim templist As New List(Of String)
                 Dim line As String
-                Dim updown() As String = System.IO.File.ReadAllLines(path)
-                templist.AddRange(updown)
-                Array.Clear(updown, 0, updown.Length)
+                templist.AddRange(System.IO.File.ReadAllLines(path))
                 line = item
                 line = line.Remove(0, line.IndexOf("  :  ") + 5)
                 ' The position is taken before removal. For the first line, Insert(index - 1)
@@ -194,8 +185,7 @@ Public Class RemoveShortcut
                 index = templist.IndexOf(line)
                 templist.Remove(line)
                 templist.Insert(index - 1, line)
-                updown = templist.ToArray
-                System.IO.File.WriteAllLines(path, updown)
+                System.IO.File.WriteAllLines(path, templist.ToArray)
                 ' The box is cleared because LOADSHORTCUTS only appends. Selecting the saved text
                 ' afterwards keeps the moved entry highlighted.
                 Box.Items.Clear()
@@ -213,9 +203,7 @@ Public Class RemoveShortcut
                 Dim index As Integer
                 Dim templist As New List(Of String)
                 Dim line As String
-                Dim updown() As String = System.IO.File.ReadAllLines(path)
-                templist.AddRange(updown)
-                Array.Clear(updown, 0, updown.Length)
+                templist.AddRange(System.IO.File.ReadAllLines(path))
                 line = item
                 line = line.Remove(0, line.IndexOf("  :  ") + 5)
                 index = templist.IndexOf(line)
@@ -223,8 +211,7 @@ Public Class RemoveShortcut
                 ' For the last line, index + 1 is past the shortened list, so Insert throws before
                 ' the file is written.
                 templist.Insert(index + 1, line)
-                updown = templist.ToArray
-                System.IO.File.WriteAllLines(path, updown)
+                System.IO.File.WriteAllLines(path, templist.ToArray)
                 Box.Items.Clear()
                 UPDATEICONS()
                 Box.SelectedItem = item
@@ -274,10 +261,10 @@ Public Class RemoveShortcut
     ''' </summary>
     Private Sub cico_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cico.Click
         If Box.SelectedItems.Count = 1 Then
-            Dim sploc As String = Box.SelectedItems(0)
-            sploc = sploc.Remove(0, sploc.IndexOf("  :  ") + 5)
-            fullpath = sploc
-            iconame = NAMEONLY(sploc)
+            Dim selectedpath As String = Box.SelectedItems(0)
+            selectedpath = selectedpath.Remove(0, selectedpath.IndexOf("  :  ") + 5)
+            fullpath = selectedpath
+            iconame = NAMEONLY(selectedpath)
             Browse_Icon.Show()
         End If
     End Sub
