@@ -28,8 +28,7 @@ Public Class Options
         'A new list was created
         Dim lin As New List(Of String)
         'returns content into list
-        Dim stFileContents() As String = System.IO.File.ReadAllLines(path)
-        lin.AddRange(stFileContents)
+        lin.AddRange(System.IO.File.ReadAllLines(path))
 
         'if the list has more than 1 items, the first item is true, then checked
         If lin.Count > 1 Then
@@ -68,10 +67,10 @@ Public Class Options
             End If
         End If
 
-        opacitybar.Minimum = CInt(50)
+        opacitybar.Minimum = 50
         ' With the default LargeChange of 10, a scroll bar only reaches Maximum - LargeChange + 1,
         ' so 109 lets the user reach 100 (fully opaque), while Minimum keeps it at 50 or more.
-        opacitybar.Maximum = CInt(109)
+        opacitybar.Maximum = 109
         If lin.Count > 2 Then
             ' Minimum and Maximum must be set before Value, because a Value outside the range
             ' throws; a stored opacity outside 50..109 throws here.
@@ -302,18 +301,13 @@ Public Class Options
 
         Try
             'Adds values to list
-            Dim insertfromthelist As String
-            ' A Boolean converts to "True" or "False", the exact strings Load compares against.
-            insertfromthelist = startbox.Checked
-            Dim insertfromthelist2 As String
-            insertfromthelist2 = topbox.Checked
-
             Dim linha As List(Of String)
             linha = New List(Of String)
             ' Insert(i) needs i <= Count, so the lines must be added in order 0 to 6; if any step
             ' is skipped, a later Insert throws, the catch below reports it and nothing is saved.
-            linha.Insert(0, insertfromthelist)
-            linha.Insert(1, insertfromthelist2)
+            ' A Boolean converts to "True" or "False", the exact strings Load compares against.
+            linha.Insert(0, startbox.Checked)
+            linha.Insert(1, topbox.Checked)
             linha.Insert(2, opacitybar.Value)
             ' The KnownColor enum becomes its numeric text in the list, which Load reads back with
             ' CInt and FromKnownColor.
@@ -351,9 +345,8 @@ Public Class Options
             End If
 
             'creates file and save's into it
-            Dim arrayfromthelist() As String = linha.ToArray()
             ' WriteAllLines replaces the whole file, so all seven lines are written each time.
-            System.IO.File.WriteAllLines(path, arrayfromthelist)
+            System.IO.File.WriteAllLines(path, linha.ToArray())
             If Form1.LANG = "EN" Then
                 MessageBox.Show("Your options have been saved.", "Info", MessageBoxButtons.OK)
             End If
