@@ -53,13 +53,13 @@ Public Class UpdateForm
     End Sub
 
     Public Shared Sub _web_DownloadProgressChanged(ByVal sender As Object, ByVal e As System.Net.DownloadProgressChangedEventArgs)
-        Dim BytesReceivedFormatted As Double = Math.Round(CDbl(e.BytesReceived * 0.001))
-        Dim TotalBytesToReceiveFormatted As Double = Math.Round(CDbl(e.TotalBytesToReceive) * 0.001)
+        Dim BytesReceivedFormatted As Double = Math.Round(e.BytesReceived * 0.001)
+        Dim TotalBytesToReceiveFormatted As Double = Math.Round(e.TotalBytesToReceive * 0.001)
 
         UpdateForm.complete = TotalBytesToReceiveFormatted
 
         UpdateForm.statusbar.Maximum = CInt(Math.Max(TotalBytesToReceiveFormatted, BytesReceivedFormatted))
-        UpdateForm.statusbar.Minimum = CInt(0)
+        UpdateForm.statusbar.Minimum = 0
         UpdateForm.statusbar.Value = CInt(BytesReceivedFormatted)
 
         If Form1.LANG = "EN" Then
@@ -78,7 +78,7 @@ Public Class UpdateForm
         UpdateForm.statusbar.Value = UpdateForm.complete
         If e.Cancelled = False AndAlso e.Error Is Nothing Then
             Try
-                Dim resultString As String = CStr(e.Result)
+                Dim resultString As String = e.Result
                 Dim currentString As String = IO.File.ReadAllText(My.Application.Info.DirectoryPath & "\data\version.vr")
 
                 If New Version(resultString) > New Version(currentString) Then
@@ -161,13 +161,13 @@ Public Class UpdateForm
     End Sub
 
     Public Shared Sub down_DownloadProgressChanged(ByVal sender As Object, ByVal e As System.Net.DownloadProgressChangedEventArgs)
-        Dim BytesReceivedFormatted As Double = Math.Round(CDbl(e.BytesReceived * 0.001))
-        Dim TotalBytesToReceiveFormatted As Double = Math.Round(CDbl(e.TotalBytesToReceive) * 0.001)
+        Dim BytesReceivedFormatted As Double = Math.Round(e.BytesReceived * 0.001)
+        Dim TotalBytesToReceiveFormatted As Double = Math.Round(e.TotalBytesToReceive * 0.001)
 
         UpdateForm.complete = TotalBytesToReceiveFormatted
 
         UpdateForm.statusbar.Maximum = CInt(Math.Max(TotalBytesToReceiveFormatted, BytesReceivedFormatted))
-        UpdateForm.statusbar.Minimum = CInt(0)
+        UpdateForm.statusbar.Minimum = 0
         UpdateForm.statusbar.Value = CInt(BytesReceivedFormatted)
 
         If Form1.LANG = "EN" Then
