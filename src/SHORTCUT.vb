@@ -12,12 +12,11 @@ Public Class SHORTCUT
         Dim thefile As String = path
         Dim thelinktarget As String = ""
         While thefile <> ""
-            Dim FileName As String = thefile
             Dim MyShell As New WshShell
             Dim MyShortcut As IWshShortcut
             ' CreateShortcut on an existing .lnk path loads that shortcut, so TargetPath here is
             ' its stored target.
-            MyShortcut = MyShell.CreateShortcut(FileName)
+            MyShortcut = MyShell.CreateShortcut(thefile)
             thelinktarget = thelinktarget & MyShortcut.TargetPath
             thefile = thelinktarget
             ' Targets inside the Windows Installer folder are refused, and the Add form is shown
@@ -44,10 +43,9 @@ Public Class SHORTCUT
         Dim thefile As String = path
         Dim thelinktarget As String = ""
         While thefile <> ""
-            Dim FileName As String = thefile
             Dim MyShell As New WshShell
             Dim MyShortcut As IWshShortcut
-            MyShortcut = MyShell.CreateShortcut(FileName)
+            MyShortcut = MyShell.CreateShortcut(thefile)
             thelinktarget = thelinktarget & MyShortcut.TargetPath
             thefile = thelinktarget
             If thefile.ToUpperInvariant.Contains("C:\WINDOWS\INSTALLER") Then
