@@ -1,6 +1,5 @@
 Public Class Browse_Icon
     Private Original As Bitmap
-    Private TempIMG As Bitmap
     Private Resized As Bitmap
 
     Private Sub Browse_Icon_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
