@@ -430,7 +430,7 @@ Public Class Form1
                             wronglines.Remove(wronglines(0))
                         End If
                     End If
-                    i = (i - 1)
+                    i = i - 1
                 End While
             End While
         End If
@@ -1510,16 +1510,16 @@ Public Class Form1
     ''' can show dialogs directly. A cancelled or failed check, and any exception while reading
     ''' version.vr, ends silently.
     ''' </summary>
-    Overloads Shared Sub _web_DownloadStringCompleted(ByVal sender As Object, ByVal e As System.Net.DownloadStringCompletedEventArgs)
+    Shared Sub _web_DownloadStringCompleted(ByVal sender As Object, ByVal e As System.Net.DownloadStringCompletedEventArgs)
         If Not e.Cancelled AndAlso e.Error Is Nothing Then
             Try
-                Dim myversion As String = e.Result
-                Dim oldversion As String = (File.ReadAllText(My.Application.Info.DirectoryPath & "\data\" & "version.vr"))
+                Dim newversion As String = e.Result
+                Dim oldversion As String = File.ReadAllText(My.Application.Info.DirectoryPath & "\data\" & "version.vr")
                 ' The downloaded text and the stored version are compared as version numbers, so
                 ' 2.0.10 is newer than 2.0.3.
-                If New Version(myversion) > New Version(oldversion) Then
+                If New Version(newversion) > New Version(oldversion) Then
                     If Form1.LANG = "EN" Then
-                        If MessageBox.Show("There is a new ShortcutMan.G version available: " & myversion & Environment.NewLine & _
+                        If MessageBox.Show("There is a new ShortcutMan.G version available: " & newversion & Environment.NewLine & _
                                            "Do you wish to download it now?", "ShortcutMan.G", MessageBoxButtons.YesNo, MessageBoxIcon.Information) = DialogResult.Yes Then
 
                             UpdateForm.DOWNLOADBOOLEAN = True
@@ -1527,7 +1527,7 @@ Public Class Form1
 
                         End If
                     ElseIf Form1.LANG = "PT" Then
-                        If MessageBox.Show("Existe uma nova versão do ShortcutMan.G disponivel: " & myversion & Environment.NewLine & _
+                        If MessageBox.Show("Existe uma nova versão do ShortcutMan.G disponivel: " & newversion & Environment.NewLine & _
                                            "Deseja fazer o download agora?", "ShortcutMan.G", MessageBoxButtons.YesNo, MessageBoxIcon.Information) = DialogResult.Yes Then
 
                             UpdateForm.DOWNLOADBOOLEAN = True
